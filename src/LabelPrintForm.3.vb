@@ -657,8 +657,9 @@ FncExit:
             End If
 
             wstrValue = ""
-            ' Overrides the value from radKeisenn_Ari_1, so only this key decides Keisenn.
-            Com05_IniGet(gstrMyPgIniFullPath, Me.Name, "radKeisenn_Ari_2", wstrValue)
+            ' Reads radKeisenn_Ari_1 again as WriteIni writes it ("0" for no ruled lines), and
+            ' overrides the value above, so only this reading decides Keisenn.
+            Com05_IniGet(gstrMyPgIniFullPath, Me.Name, "radKeisenn_Ari_1", wstrValue)
             If wstrValue = "0" Then
                 m_Joken.Keisenn = Kei_Senn.Nasi
             Else

@@ -32,9 +32,9 @@ Partial Public Class LabelPrintForm
                 Com05_IniSet(gstrMyPgIniFullPath, Me.Name, "SokudenPreviewOn", "0")
             End If
 
-            ' Both keys are always written. At most one holds "1". If Reiout is neither All
-            ' nor YomitoriCd, both are "0".
-            If m_Joken.Reiout = ReioutSyurui.All Then
+            ' Both keys are always written: Print_Out_1 holds "1" for Gennpinn and
+            ' Print_Out_2 holds "1" for YomitoriCd.
+            If m_Joken.Reiout = ReioutSyurui.Gennpinn Then
                 Com05_IniSet(gstrMyPgIniFullPath, Me.Name, "Print_Out_1", "1")
             Else
                 Com05_IniSet(gstrMyPgIniFullPath, Me.Name, "Print_Out_1", "0")

@@ -1,0 +1,4 @@
+''' <summary>画面共通のチェックボックス</summary>
+Public Class Ctl_ColorCheck
+    Inherits CheckBox
+End Class

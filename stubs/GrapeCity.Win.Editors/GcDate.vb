@@ -1,0 +1,102 @@
+' Stand-in for the commercial GrapeCity.Win.Editors input editors: only the members this program calls, built on Windows Forms.
+Imports System.ComponentModel
+Imports System.Globalization
+
+''' <summary>
+''' 日付ボックス。Text は空欄なら ""、日付があれば yyyy/MM/dd。
+''' 入力した 2024/1/5 や 20240105 は、ボックスを離れたときにその日付として読む。
+''' 読めない・受け付けられない入力は前の値に戻す。
+''' </summary>
+Public Class GcDate
+    Inherits TextBox
+    Implements ISupportInitialize
+
+    Private m_value As Date?
+    Private m_align As System.Drawing.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal container As IContainer)
+        container.Add(Me)
+    End Sub
+
+    Public Property AcceptsCrLf As CrLfMode
+    Public Property FlatStyle As FlatStyleEx
+    Public Property PromptChar As Char
+    Public ReadOnly Property Spin As New DateSpin
+
+    ''' <summary>All: フォーカスを得たとき全体を選択する。</summary>
+    Public Property HighlightText As HighlightText
+
+    ''' <summary>文字の配置（横方向を TextAlign に反映する）。</summary>
+    Public Property ContentAlignment As System.Drawing.ContentAlignment
+        Get
+            Return m_align
+        End Get
+        Set(ByVal value As System.Drawing.ContentAlignment)
+            m_align = value
+            TextAlign = ToHorizontal(value)
+        End Set
+    End Property
+
+    ''' <summary>日付。Nothing なら空欄。</summary>
+    Public Property Value As Date?
+        Get
+            Return m_value
+        End Get
+        Set(ByVal value As Date?)
+            m_value = value
+            MyBase.Text = If(value.HasValue, value.Value.ToString("yyyy/MM/dd", CultureInfo.InvariantCulture), "")
+        End Set
+    End Property
+
+    ''' <summary>"" で空欄にし、日付の文字列（yyyy/M/d か yyyyMMdd）ならその日付にする。</summary>
+    Public Overrides Property Text As String
+        Get
+            Return MyBase.Text
+        End Get
+        Set(ByVal value As String)
+            Commit(value)
+        End Set
+    End Property
+
+    ''' <summary>日付として受け付けるかどうか。派生クラスが範囲を絞る。</summary>
+    Protected Overridable Function IsValidDate(ByVal d As Date) As Boolean
+        Return True
+    End Function
+
+    ' 空欄なら値なし、読めて受け付けられる日付ならその日付、それ以外は前の値のまま。
+    Private Sub Commit(ByVal s As String)
+        Dim d As Date
+        If s Is Nothing OrElse s.Trim() = "" Then
+            Value = Nothing
+        ElseIf Date.TryParseExact(s.Trim(), {"yyyyMMdd", "yyyy/M/d"}, CultureInfo.InvariantCulture, DateTimeStyles.None, d) AndAlso IsValidDate(d) Then
+            Value = d
+        Else
+            Value = m_value
+        End If
+    End Sub
+
+    Protected Overrides Sub OnValidating(ByVal e As CancelEventArgs)
+        Commit(MyBase.Text)
+        MyBase.OnValidating(e)
+    End Sub
+
+    Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+        MyBase.OnEnter(e)
+        If HighlightText = HighlightText.All Then SelectAll()
+    End Sub
+
+    Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+    End Sub
+
+    Public Sub EndInit() Implements ISupportInitialize.EndInit
+    End Sub
+
+End Class
+
+''' <summary>GcDate.Spin の設定（見た目だけ）。</summary>
+Public Class DateSpin
+    Public Property AllowSpin As Boolean
+End Class
