@@ -94,7 +94,7 @@ Module FK01
         Try
             File.AppendAllText(Path.Combine(gstrLogDirNm, gstrPgID & ".log"),
                                Now.ToString("yyyy/MM/dd HH:mm:ss") & vbTab & gstrPgID & vbTab & PI_Ope & vbTab & PI_Detail & vbCrLf,
-                               Encoding.UTF8)
+                               New UTF8Encoding(False))
         Catch ex As Exception
             'ログが書けなくても処理は続ける
         End Try

@@ -124,7 +124,6 @@ Public Class CellReport
         ''' <summary>Starts the first page, called pageName, from the template sheet sheetName.</summary>
         Public Sub Start(sheetName As String, pageName As String)
             If Not _r._template.TryGetWorksheet(sheetName, _r._sheet) Then
-                _r._sheet = Nothing
                 _r.Fail("テンプレートにシート「" & sheetName & "」がありません。")
                 Return
             End If

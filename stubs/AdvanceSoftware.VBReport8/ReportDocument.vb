@@ -68,7 +68,7 @@ Public Class ReportDocument
         Dim state = g.Save()
         g.TranslateTransform(sheetRect.X + Margin * unit, sheetRect.Y + Margin * unit)
         g.ScaleTransform(unit * fit, unit * fit)
-        Using pen As New Pen(Color.Black, 0.75F), sf As New StringFormat(StringFormatFlags.NoWrap Or StringFormatFlags.NoClip)
+        Using pen As New Pen(Color.Black, 0.75F), sf As New StringFormat(StringFormatFlags.NoWrap Or StringFormatFlags.NoClip Or StringFormatFlags.MeasureTrailingSpaces)
             For Each c In ws.Range(p.FirstRow, 1, p.LastRow, p.LastColumn).CellsUsed(XLCellsUsedOptions.All)
                 Dim rc = area(c.Address.ColumnNumber, c.Address.RowNumber, c.Address.ColumnNumber, c.Address.RowNumber)
                 Dim b = c.Style.Border

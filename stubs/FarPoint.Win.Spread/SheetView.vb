@@ -92,8 +92,9 @@ Namespace Spread
         Public Sub SetActiveCell(row As Integer, column As Integer)
             Dim selected = SelectedRows()
             Owner.CurrentCell = Owner.Rows(row).Cells(column)
-            For i = 0 To RowCount - 1
-                Owner.Rows(i).Selected = selected.Contains(i)
+            Owner.ClearSelection()
+            For Each i In selected
+                Owner.Rows(i).Selected = True
             Next
         End Sub
 
