@@ -37,9 +37,13 @@ Public Class GcComboBox
         End Get
     End Property
 
-    ''' <summary>設定すると、その文字列の項目があればそれを選ぶ。</summary>
+    ''' <summary>
+    ''' 設定すると、その文字列の項目があればそれを選ぶ。一覧からだけ選ぶときは、選んだ項目の文字列
+    ''' （なければ ""）。
+    ''' </summary>
     Public Overrides Property Text As String
         Get
+            If DropDownStyle = ComboBoxStyle.DropDownList Then Return If(SelectedItem Is Nothing, "", SelectedItem.Text)
             Return MyBase.Text
         End Get
         Set(ByVal value As String)

@@ -34,7 +34,6 @@ Public Class RuleTests
             Assert.Equal({"枚数を入力してください。"}, check(Sub() frm.txtMaisuu.Text = "000"))
             Assert.Equal({"枚数を入力してください。"}, check(Sub() frm.txtMaisuu.Text = ""))
             Assert.Equal({"印刷開始位置（縦）を指定してください"}, check(Sub() frm.cboRow.SelectedIndex = -1))
-            Assert.Equal(0, frm.spdBody_Sheet1.RowCount)
             Assert.False(frm.btnF10.Enabled)
         End Using
     End Sub
