@@ -18,7 +18,7 @@ Public Class FRM_COM01_Preview
         _printer = printer
         Text = title
         Size = New Size(880, 960)
-        StartPosition = FormStartPosition.CenterParent
+        StartPosition = FormStartPosition.CenterScreen
         Dim btnPrint As New Button With {.Text = "印刷", .AutoSize = True}
         Dim btnClose As New Button With {.Text = "閉じる", .AutoSize = True, .DialogResult = DialogResult.Cancel}
         AddHandler btnPrint.Click,

@@ -3,8 +3,8 @@ Imports System.ComponentModel
 Imports System.Globalization
 
 ''' <summary>
-''' 日付ボックス。Text は空欄なら ""、日付があれば yyyy/MM/dd。
-''' 入力した 2024/1/5 や 20240105 は、ボックスを離れたときにその日付として読む。
+''' 日付ボックス。Text は値が空なら ""、日付があれば yyyy/MM/dd。
+''' 入力した 2024/1/5 や 20240105 は、読める日付になった時点で値になり、ボックスを離れると yyyy/MM/dd で表示する。
 ''' 読めない・受け付けられない入力は前の値に戻す。
 ''' </summary>
 Public Class GcDate
@@ -54,7 +54,7 @@ Public Class GcDate
     ''' <summary>"" で空欄にし、日付の文字列（yyyy/M/d か yyyyMMdd）ならその日付にする。</summary>
     Public Overrides Property Text As String
         Get
-            Return MyBase.Text
+            Return If(m_value.HasValue, m_value.Value.ToString("yyyy/MM/dd", CultureInfo.InvariantCulture), "")
         End Get
         Set(ByVal value As String)
             Commit(value)
@@ -76,6 +76,17 @@ Public Class GcDate
         Else
             Value = m_value
         End If
+    End Sub
+
+    ' 入力中も、読める日付になった時点でその日付を値にする（表示はボックスを離れるまでそのまま）。
+    Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
+        Dim d As Date
+        If MyBase.Text.Trim() = "" Then
+            m_value = Nothing
+        ElseIf Date.TryParseExact(MyBase.Text.Trim(), {"yyyyMMdd", "yyyy/M/d"}, CultureInfo.InvariantCulture, DateTimeStyles.None, d) AndAlso IsValidDate(d) Then
+            m_value = d
+        End If
+        MyBase.OnTextChanged(e)
     End Sub
 
     Protected Overrides Sub OnValidating(ByVal e As CancelEventArgs)
