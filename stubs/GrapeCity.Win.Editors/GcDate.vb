@@ -8,36 +8,27 @@ Imports System.Globalization
 ''' 読めない・受け付けられない入力は前の値に戻す。
 ''' </summary>
 Public Class GcDate
-    Inherits TextBox
-    Implements ISupportInitialize
+    Inherits GcEditBase
 
     Private m_value As Date?
-    Private m_align As System.Drawing.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
 
     Public Sub New()
     End Sub
 
     Public Sub New(ByVal container As IContainer)
-        container.Add(Me)
+        MyBase.New(container)
     End Sub
 
-    Public Property AcceptsCrLf As CrLfMode
-    Public Property FlatStyle As FlatStyleEx
     Public Property PromptChar As Char
     Public ReadOnly Property Spin As New DateSpin
 
     ''' <summary>All: フォーカスを得たとき全体を選択する。</summary>
     Public Property HighlightText As HighlightText
 
-    ''' <summary>文字の配置（横方向を TextAlign に反映する）。</summary>
-    Public Property ContentAlignment As System.Drawing.ContentAlignment
+    Protected Overrides ReadOnly Property SelectAllOnEnter As Boolean
         Get
-            Return m_align
+            Return HighlightText = HighlightText.All
         End Get
-        Set(ByVal value As System.Drawing.ContentAlignment)
-            m_align = value
-            TextAlign = ToHorizontal(value)
-        End Set
     End Property
 
     ''' <summary>日付。Nothing なら空欄。</summary>
@@ -92,17 +83,6 @@ Public Class GcDate
     Protected Overrides Sub OnValidating(ByVal e As CancelEventArgs)
         Commit(MyBase.Text)
         MyBase.OnValidating(e)
-    End Sub
-
-    Protected Overrides Sub OnEnter(ByVal e As EventArgs)
-        MyBase.OnEnter(e)
-        If HighlightText = HighlightText.All Then SelectAll()
-    End Sub
-
-    Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-    End Sub
-
-    Public Sub EndInit() Implements ISupportInitialize.EndInit
     End Sub
 
 End Class

@@ -6,43 +6,34 @@ Imports System.ComponentModel
 ''' コードから Text に設定した文字列は制限しない。
 ''' </summary>
 Public Class GcTextBox
-    Inherits TextBox
-    Implements ISupportInitialize
+    Inherits GcEditBase
 
-    Private m_align As System.Drawing.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
     Private m_fromCode As Boolean
 
     Public Sub New()
     End Sub
 
     Public Sub New(ByVal container As IContainer)
-        container.Add(Me)
+        MyBase.New(container)
     End Sub
 
-    Public Property AcceptsCrLf As CrLfMode
     Public Property AcceptsTabChar As TabCharMode
     Public Property AllowSpace As AllowSpace
     Public Property Ellipsis As EllipsisMode
-    Public Property FlatStyle As FlatStyleEx
     Public Property MaxLengthUnit As LengthUnit
     Public ReadOnly Property DropDown As New TextBoxDropDown
 
     ''' <summary>True: フォーカスを得たとき全体を選択する。</summary>
     Public Property HighlightText As Boolean
 
+    Protected Overrides ReadOnly Property SelectAllOnEnter As Boolean
+        Get
+            Return HighlightText
+        End Get
+    End Property
+
     ''' <summary>入力できる文字。"9": 数字、"Aa9#": 空白以外の ASCII 文字、"H": 半角文字、"": 制限なし。</summary>
     Public Property Format As String = ""
-
-    ''' <summary>文字の配置（横方向を TextAlign に反映する）。</summary>
-    Public Property ContentAlignment As System.Drawing.ContentAlignment
-        Get
-            Return m_align
-        End Get
-        Set(ByVal value As System.Drawing.ContentAlignment)
-            m_align = value
-            TextAlign = ToHorizontal(value)
-        End Set
-    End Property
 
     Public Overrides Property Text As String
         Get
@@ -80,17 +71,6 @@ Public Class GcTextBox
             End If
         End If
         MyBase.OnTextChanged(e)
-    End Sub
-
-    Protected Overrides Sub OnEnter(ByVal e As EventArgs)
-        MyBase.OnEnter(e)
-        If HighlightText Then SelectAll()
-    End Sub
-
-    Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-    End Sub
-
-    Public Sub EndInit() Implements ISupportInitialize.EndInit
     End Sub
 
 End Class

@@ -2,15 +2,7 @@
 ''' One test for each job, through FK01_Initialize and a real LabelPrintForm.
 ''' </summary>
 Public Class JobTests
-    Implements IDisposable
-
-    Public Sub New()
-        TestEnv.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        FK01_Finalize()
-    End Sub
+    Inherits ProgramTest
 
     <Fact>
     Public Sub Start_RestoresSavedWindowAndChoices_AndListsPrinters()

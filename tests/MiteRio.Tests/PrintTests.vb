@@ -4,15 +4,7 @@ Imports ClosedXML.Excel
 ''' F10 発行 through the preview and straight to the PDF queue, read back from the saved workbook.
 ''' </summary>
 Public Class PrintTests
-    Implements IDisposable
-
-    Public Sub New()
-        TestEnv.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        FK01_Finalize()
-    End Sub
+    Inherits ProgramTest
 
     ''' <summary>Prints the first <paramref name="rows"/> grid rows and opens the saved workbook.</summary>
     Private Function Print(ByVal frm As LabelPrintForm, ByVal rows As Integer) As XLWorkbook

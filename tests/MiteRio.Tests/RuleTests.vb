@@ -3,15 +3,7 @@
 ''' the ini round trip.
 ''' </summary>
 Public Class RuleTests
-    Implements IDisposable
-
-    Public Sub New()
-        TestEnv.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        FK01_Finalize()
-    End Sub
+    Inherits ProgramTest
 
     <Fact>
     Public Sub InputCheck_RefusesEachBadConditionWithItsMessage()
@@ -64,6 +56,18 @@ Public Class RuleTests
         Assert.Contains("M52.ZAIKO_YOUHI = 1 AND", sql)
         Assert.Contains("M52.SIYO_KBN = 1 AND", sql)
         Assert.DoesNotContain("HIN_NM", sql)
+    End Sub
+
+    <Fact>
+    Public Sub Search_StopsWhenTheProgressWindowIsCancelled()
+        TestEnv.Start(Rows & "INSERT INTO M52_HIN (KAISYA_CD, HIN_CD, TRK_YMD) VALUES " &
+                      String.Join(",", Enumerable.Range(1, 3000).Select(Function(i) "('001','X" & i & "','2024-05-01')")) & ";")
+        Using frm As LabelPrintForm = OpenForm()
+            frm.txtChgYmdFr.Text = "2000/01/01"
+            Assert.Equal({"処理を中止しました。"}, CloseDialogs(Sub() frm.btnSearch.PerformClick(), cancelProgress:=True))
+            Assert.False(frm.btnF10.Enabled)
+            Assert.Empty(Application.OpenForms.OfType(Of ProgressForm)())
+        End Using
     End Sub
 
     <Fact>

@@ -55,9 +55,10 @@ INSERT INTO M52_HIN (KAISYA_CD, HIN_CD, HIN_NM, HIN_NM2, HIN_RM, JAN_CD, HIRI_SU
 
     ''' <summary>
     ''' Runs <paramref name="action"/> while a timer closes each message box and preview window that
-    ''' opens; returns the message texts, and "preview" for a preview window.
+    ''' opens; returns the message texts, and "preview" for a preview window. With
+    ''' <paramref name="cancelProgress"/>, it also presses the progress window's cancel button.
     ''' </summary>
-    Public Function CloseDialogs(ByVal action As Action) As List(Of String)
+    Public Function CloseDialogs(ByVal action As Action, Optional ByVal cancelProgress As Boolean = False) As List(Of String)
         Dim texts As New List(Of String)
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick,
@@ -69,6 +70,8 @@ INSERT INTO M52_HIN (KAISYA_CD, HIN_CD, HIN_NM, HIN_NM2, HIN_RM, JAN_CD, HIRI_SU
                         ElseIf TypeOf f Is FRM_COM01_Preview AndAlso f.Modal Then
                             texts.Add("preview")
                             f.Close()
+                        ElseIf TypeOf f Is ProgressForm AndAlso cancelProgress Then
+                            f.Controls.OfType(Of Button)().Single().PerformClick()
                         End If
                     Next
                 End Sub
@@ -98,3 +101,17 @@ INSERT INTO M52_HIN (KAISYA_CD, HIN_CD, HIN_NM, HIN_NM2, HIN_RM, JAN_CD, HIRI_SU
     End Function
 
 End Module
+
+''' <summary>A test that starts the program's settings and database with the test's rows, and ends them.</summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Protected Sub New()
+        TestEnv.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        FK01_Finalize()
+    End Sub
+
+End Class
