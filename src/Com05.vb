@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Text
-
 ''' <summary>
 ''' ファイル・INIファイル関連の共通関数
 ''' </summary>

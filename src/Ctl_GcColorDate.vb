@@ -1,5 +1,3 @@
-Imports System.Globalization
-
 ''' <summary>
 ''' 画面共通の日付ボックス。orgMinValue～orgMaxValue の外の日付は受け付けない。
 ''' </summary>

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Text
-
 ''' <summary>
 ''' 起動・終了・操作ログ・プリンタ関連の共通処理
 ''' </summary>

@@ -1,7 +1,6 @@
 ' Stand-in for the commercial AdvanceSoftware.VBReport8 Excel-template report (CellReport): only the
 ' members this program calls, built on ClosedXML. Each page is a copy of a template sheet in a new
 ' workbook; values, lines and images go to the cells that hold marker texts ("**name") in the template.
-Imports System.ComponentModel
 Imports ClosedXML.Excel
 
 ''' <summary>Line style for Attr.LineXxx (thin only).</summary>

@@ -1,7 +1,6 @@
 ' Stand-in for the commercial AdvanceSoftware.VBReport8 report document and viewer: the finished
 ' pages of a CellReport, saved through ClosedXML, drawn by a plain renderer on a Graphics (A4
 ' portrait), printed with System.Drawing.Printing and shown in a scrolling viewer.
-Imports System.Drawing.Printing
 Imports ClosedXML.Excel
 
 ''' <summary>An image placed on a page, its top left corner at Cell.</summary>

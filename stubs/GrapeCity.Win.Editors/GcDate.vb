@@ -1,6 +1,4 @@
 ' Stand-in for the commercial GrapeCity.Win.Editors input editors: only the members this program calls, built on Windows Forms.
-Imports System.ComponentModel
-Imports System.Globalization
 
 ''' <summary>
 ''' 日付ボックス。Text は値が空なら ""、日付があれば yyyy/MM/dd。

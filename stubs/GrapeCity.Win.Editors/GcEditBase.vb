@@ -1,5 +1,4 @@
 ' Stand-in for the commercial GrapeCity.Win.Editors input editors: only the members this program calls, built on Windows Forms.
-Imports System.ComponentModel
 
 ''' <summary>
 ''' テキストボックスと日付ボックスに共通の設定。
