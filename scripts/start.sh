@@ -5,7 +5,7 @@
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
 bash "$ROOT/scripts/services.sh" || exit 1
 EXE="$ROOT/src/bin/Debug/net48/MiteRio.exe"
-dotnet build "$ROOT/src/MiteRio.vbproj" -nologo -v q || exit 1
+dotnet build "$ROOT/src/MiteRio.vbproj" -nologo -v q -clp:ErrorsOnly || exit 1
 export LANG=ja_JP.UTF-8 MONO_IOMAP=all
 if [ -n "$DISPLAY" ]; then
     exec mono "$EXE" "$@"

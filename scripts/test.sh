@@ -5,7 +5,7 @@ set -o pipefail
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$ROOT"
 bash scripts/services.sh || exit 1
-dotnet build MiteRio.sln -nologo -v q || exit 1
+dotnet build MiteRio.sln -nologo -v q -clp:ErrorsOnly || exit 1
 export LANG=ja_JP.UTF-8 MONO_IOMAP=all DOTNET_CLI_UI_LANGUAGE=en
 xvfb-run -a -s "-screen 0 1280x1024x24" dotnet test MiteRio.sln --no-build -nologo 2>&1 | tee /tmp/miterio-test.log
 RC=$?
