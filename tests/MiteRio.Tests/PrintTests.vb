@@ -79,18 +79,19 @@ Public Class PrintTests
     <Fact>
     Public Sub PrintWithoutPreview_LandsAsPdf()
         Dim pdfDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before As Integer = If(Directory.Exists(pdfDir), Directory.GetFiles(pdfDir, "*.pdf").Length, 0)
+        Dim started As Date = Date.UtcNow.AddSeconds(-1)
         Using frm As LabelPrintForm = OpenForm()
             frm.chkPreview.Checked = False
             Search(frm)
             Assert.Empty(CloseDialogs(Sub() frm.btnF10.PerformClick()))
         End Using
-        Dim waited As Integer = 0
-        Do While waited < 60000 AndAlso (Not Directory.Exists(pdfDir) OrElse Directory.GetFiles(pdfDir, "*.pdf").Length = before)
+        Dim landed = Function() Directory.Exists(pdfDir) AndAlso Directory.GetFiles(pdfDir, "*.pdf").Any(
+                         Function(f) File.GetLastWriteTimeUtc(f) >= started AndAlso New FileInfo(f).Length > 0)
+        For waited As Integer = 0 To 120
+            If landed() Then Exit For
             Threading.Thread.Sleep(500)
-            waited += 500
-        Loop
-        Assert.Equal(before + 1, Directory.GetFiles(pdfDir, "*.pdf").Length)
+        Next
+        Assert.True(landed())
         Dim log As String = File.ReadAllText(Path.Combine(gstrLogDirNm, "ML71.log"))
         Assert.Contains("発行" & vbTab & "現品票, 1行目の商品コード: P001", log)
     End Sub
