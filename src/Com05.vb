@@ -15,17 +15,11 @@ Module Com05
     Public Function Com05_IniGet(ByVal PI_Path As String, ByVal PI_Section As String, ByVal PI_Key As String, ByRef PO_Value As String) As Integer
         PO_Value = ""
         If Not File.Exists(PI_Path) Then Return -1
-        Dim section As String = ""
-        For Each line As String In File.ReadAllLines(PI_Path, Encoding.UTF8)
-            Dim s As String = line.Trim()
-            If s.StartsWith("[") AndAlso s.EndsWith("]") Then
-                section = s.Substring(1, s.Length - 2)
-            ElseIf section = PI_Section AndAlso s.Contains("=") AndAlso s.Substring(0, s.IndexOf("=")).Trim() = PI_Key Then
-                PO_Value = s.Substring(s.IndexOf("=") + 1).Trim()
-                Return 0
-            End If
-        Next
-        Return -1
+        Dim lines As String() = File.ReadAllLines(PI_Path, Encoding.UTF8)
+        Dim i As Integer = FindKey(lines, PI_Section, PI_Key, Nothing)
+        If i < 0 Then Return -1
+        PO_Value = lines(i).Substring(lines(i).IndexOf("=") + 1).Trim()
+        Return 0
     End Function
 
     ''' <summary>
@@ -36,29 +30,41 @@ Module Com05
         Try
             Dim lines As New List(Of String)
             If File.Exists(PI_Path) Then lines.AddRange(File.ReadAllLines(PI_Path, Encoding.UTF8))
-            Dim section As String = ""
-            Dim sectionEnd As Integer = -1
-            For i As Integer = 0 To lines.Count - 1
-                Dim s As String = lines(i).Trim()
-                If s.StartsWith("[") AndAlso s.EndsWith("]") Then
-                    section = s.Substring(1, s.Length - 2)
-                ElseIf section = PI_Section AndAlso s.Contains("=") AndAlso s.Substring(0, s.IndexOf("=")).Trim() = PI_Key Then
-                    lines(i) = PI_Key & "=" & PI_Value
-                    File.WriteAllLines(PI_Path, lines, Encoding.UTF8)
-                    Return 0
+            Dim sectionEnd As Integer
+            Dim i As Integer = FindKey(lines, PI_Section, PI_Key, sectionEnd)
+            If i >= 0 Then
+                lines(i) = PI_Key & "=" & PI_Value
+            Else
+                If sectionEnd < 0 Then
+                    lines.Add("[" & PI_Section & "]")
+                    sectionEnd = lines.Count - 1
                 End If
-                If section = PI_Section AndAlso s <> "" Then sectionEnd = i
-            Next
-            If sectionEnd < 0 Then
-                lines.Add("[" & PI_Section & "]")
-                sectionEnd = lines.Count - 1
+                lines.Insert(sectionEnd + 1, PI_Key & "=" & PI_Value)
             End If
-            lines.Insert(sectionEnd + 1, PI_Key & "=" & PI_Value)
             File.WriteAllLines(PI_Path, lines, Encoding.UTF8)
             Return 0
         Catch ex As Exception
             Return -255
         End Try
+    End Function
+
+    ''' <summary>
+    ''' PI_Section の PI_Key の行の位置（なければ -1）。PO_SectionEnd にはそのセクションの最後の行の
+    ''' 位置（セクションがなければ -1）を返す。
+    ''' </summary>
+    Private Function FindKey(ByVal lines As IList(Of String), ByVal PI_Section As String, ByVal PI_Key As String, ByRef PO_SectionEnd As Integer) As Integer
+        Dim section As String = ""
+        PO_SectionEnd = -1
+        For i As Integer = 0 To lines.Count - 1
+            Dim s As String = lines(i).Trim()
+            If s.StartsWith("[") AndAlso s.EndsWith("]") Then
+                section = s.Substring(1, s.Length - 2)
+            ElseIf section = PI_Section AndAlso s.Contains("=") AndAlso s.Substring(0, s.IndexOf("=")).Trim() = PI_Key Then
+                Return i
+            End If
+            If section = PI_Section AndAlso s <> "" Then PO_SectionEnd = i
+        Next
+        Return -1
     End Function
 
     ''' <summary>Com05_IniGet の別名</summary>
