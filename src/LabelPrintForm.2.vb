@@ -298,25 +298,25 @@ Partial Public Class LabelPrintForm
                     Me.chkPreview.Checked = False
                 End If
                 Dim Printout1 As Boolean = Me.radGennPinn.Checked
+                Dim Printout2 As Boolean = Me.radYomitori.Checked
                 If m_Joken.Reiout = LabelPrintEnums.ReioutSyurui.GennPinn Then
                     Me.radGennPinn.Checked = True
                 Else
                     Me.radGennPinn.Checked = False
                 End If
-                Dim Printout2 As Boolean = Me.radYomitori.Checked
                 If m_Joken.Reiout = LabelPrintEnums.ReioutSyurui.YomitoriCd Then
                     Me.radYomitori.Checked = True
                 Else
                     Me.radYomitori.Checked = False
                 End If
                 Dim radKeisenn_Ari As Boolean = Me.radKeisenn_Ari.Checked
+                Dim radKeisenn_Nasi As Boolean = Me.radKeisenn_Nasi.Checked
 
                 If m_Joken.Keisenn = LabelPrintEnums.Kei_Senn.Ari Then
                     Me.radKeisenn_Ari.Checked = True
                 Else
                     Me.radKeisenn_Ari.Checked = False
                 End If
-                Dim radKeisenn_Nasi As Boolean = Me.radKeisenn_Nasi.Checked
 
                 If m_Joken.Keisenn = LabelPrintEnums.Kei_Senn.Nasi Then
                     Me.radKeisenn_Nasi.Checked = True

@@ -75,6 +75,11 @@ Namespace Spread
             If horizontal = HorizontalPosition.Left Then FirstDisplayedScrollingColumnIndex = CurrentCell.ColumnIndex
         End Sub
 
+        Protected Overrides Sub OnCellMouseUp(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnCellMouseUp(e)
+            If e.RowIndex >= 0 Then ActiveSheet.TakeUserSelection()
+        End Sub
+
         Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
             MyBase.OnCellPainting(e)
             If FocusIndicatorVisible OrElse e.Handled Then Return

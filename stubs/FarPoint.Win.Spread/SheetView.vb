@@ -17,6 +17,11 @@ Namespace Spread
 
         Friend Owner As FpSpread
         Private _mode As OperationMode
+        ''' <summary>
+        ''' The selected rows: only those AddSelection or the user's click made. The DataGridView's own
+        ''' selection of its current row is no selection.
+        ''' </summary>
+        Private ReadOnly _selected As New SortedSet(Of Integer)
 
         Public Property SheetName As String
         Public Property ReferenceStyle As Model.ReferenceStyle
@@ -75,6 +80,7 @@ Namespace Spread
                 If value = 0 Then Owner.Rows.Clear() Else Owner.RowCount = value
                 ' New rows would leave the current row selected: a new sheet has no selection.
                 Owner.ClearSelection()
+                _selected.Clear()
             End Set
         End Property
 
@@ -90,10 +96,9 @@ Namespace Spread
 
         ''' <summary>Makes the cell active; the selection stays as it was.</summary>
         Public Sub SetActiveCell(row As Integer, column As Integer)
-            Dim selected = SelectedRows()
             Owner.CurrentCell = Owner.Rows(row).Cells(column)
             Owner.ClearSelection()
-            For Each i In selected
+            For Each i In _selected
                 Owner.Rows(i).Selected = True
             Next
         End Sub
@@ -102,6 +107,7 @@ Namespace Spread
         Public Sub AddSelection(row As Integer, column As Integer, rowCount As Integer, columnCount As Integer)
             For i = row To row + rowCount - 1
                 Owner.Rows(i).Selected = True
+                _selected.Add(i)
             Next
         End Sub
 
@@ -109,16 +115,16 @@ Namespace Spread
         Public Sub RemoveSelection(row As Integer, column As Integer, rowCount As Integer, columnCount As Integer)
             For i = row To row + rowCount - 1
                 Owner.Rows(i).Selected = False
+                _selected.Remove(i)
             Next
         End Sub
 
         ''' <summary>
-        ''' The rows selected on screen, by code or by the user: one range per run of adjacent rows,
-        ''' in row order, each over all columns.
+        ''' The selected rows: one range per run of adjacent rows, in row order, each over all columns.
         ''' </summary>
         Public Function GetSelections() As Model.CellRange()
             Dim ranges As New List(Of Model.CellRange)
-            Dim selected = SelectedRows()
+            Dim selected = _selected.ToList()
             Dim i = 0
             Do While i < selected.Count
                 Dim j = i
@@ -131,9 +137,11 @@ Namespace Spread
             Return ranges.ToArray()
         End Function
 
-        Private Function SelectedRows() As List(Of Integer)
-            Return Enumerable.Range(0, RowCount).Where(Function(i) Owner.Rows(i).Selected).ToList()
-        End Function
+        ''' <summary>After the user's click on a row: the rows the grid shows selected are the selection.</summary>
+        Friend Sub TakeUserSelection()
+            _selected.Clear()
+            _selected.UnionWith(Enumerable.Range(0, RowCount).Where(Function(i) Owner.Rows(i).Selected))
+        End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
         End Sub

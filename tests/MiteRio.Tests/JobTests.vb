@@ -111,4 +111,22 @@ Public Class JobTests
         frm.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub DirectPrint_WithNoSearchConditionsShowsBothMessages_AndKeepsTheScreensChoices()
+        For Each kv In {"PrintOut1=0", "PrintOut2=1", "radKeisenn_Ari=0", "radKeisenn_Nasi=1"}
+            IniSet(gstrMyPgIniFullPath, "LabelPrintForm", kv.Split("="c)(0), kv.Split("="c)(1))
+        Next
+        gstrAddParam = New String() {"-", "-", "即伝", "A0001"}
+        Dim frm As LabelPrintForm = Nothing
+        Dim msgs = CloseDialogs(Sub() frm = OpenForm())
+        Assert.Equal({"登録日の開始範囲を入力してください。",
+                      "出力対象データが選択されていません　一覧から出力したいデータを選択してください"}, msgs)
+        Assert.True(frm.IsDisposed)
+        For Each kv In {"PrintOut2=1", "radKeisenn_Nasi=1"}
+            Dim v As String = ""
+            IniGet(gstrMyPgIniFullPath, "LabelPrintForm", kv.Split("="c)(0), v)
+            Assert.Equal(kv.Split("="c)(1), v)
+        Next
+    End Sub
+
 End Class
