@@ -84,6 +84,12 @@ Public Class BaseForm
         If m_btns(idx).Enabled AndAlso Enabled Then CallSyori(idx)
     End Sub
 
+    ''' <summary>使用可に戻ったとき、アクティブコントロールにフォーカスを戻す。</summary>
+    Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
+        MyBase.OnEnabledChanged(e)
+        If Enabled AndAlso ActiveControl IsNot Nothing Then ActiveControl.Focus()
+    End Sub
+
     Private Sub CallSyori(ByVal PI_Idx As SyoriBtnIdxCom)
         Select Case PI_Idx
             Case SyoriBtnIdxCom.F5 : SubF5Syori()
