@@ -84,8 +84,9 @@ Partial Public Class LabelPrintForm
             Me.spdBody.Dock = DockStyle.Fill
 
             ' SetSpdDefine has already shown its own message. ErrMsg is still empty here, so
-            ' Finally shows no second box and DialogResult is not set.
+            ' Finally shows no second box; Abort is set here instead.
             If SetSpdDefine() <> 0 Then
+                Me.DialogResult = Windows.Forms.DialogResult.Abort
                 Exit Sub
             End If
 
@@ -485,8 +486,11 @@ Partial Public Class LabelPrintForm
         End If
 
         '印刷先プリンター保存
-        Call IniSet(gstrMyPgIniFullPath, Replace(Me.Name, "002", "001"), _
-                           "ZenkaiPrinterName", Me.cboPrinter.SelectedItem.Text)
+        ' With no printer entry chosen, the printer saved last time is kept.
+        If Me.cboPrinter.SelectedItem IsNot Nothing Then
+            Call IniSet(gstrMyPgIniFullPath, Replace(Me.Name, "002", "001"), _
+                               "ZenkaiPrinterName", Me.cboPrinter.SelectedItem.Text)
+        End If
 
         WriteIni()
 

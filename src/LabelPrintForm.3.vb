@@ -334,6 +334,7 @@ FncExit:
     Protected Overrides Sub SubF10Syori()
         Dim wstrErrMsg As String = ""
         Dim printer As String = ""
+        Dim w_previewForm As FRM_COM01_Preview = Nothing
 
         Try
             '選択されている範囲を取得する
@@ -395,7 +396,7 @@ FncExit:
                 Exit Sub
             End If
 
-            Dim w_previewForm As New FRM_COM01_Preview(C_XLS_SHEET_NM_KENPIN, gstrMyTmpDirNm & "\現品票", printer)
+            w_previewForm = New FRM_COM01_Preview(C_XLS_SHEET_NM_KENPIN, gstrMyTmpDirNm & "\現品票", printer)
             w_previewForm.SetDocument(XlsxReport1.GetDocument(C_XLS_SHEET_NM_KENPIN))
             ' With preview off, the document goes straight to the printer that CheckZenkaiPritner
             ' picked.
@@ -414,6 +415,7 @@ FncExit:
             wstrErrMsg = ex.Message & vbCrLf & vbCrLf & sf.GetMethod().ReflectedType.ToString & vbCrLf & sf.GetMethod().Name
         Finally
             FK01_SetDefaultPrinter(gstrDefaultPrinterNm)
+            If w_previewForm IsNot Nothing Then w_previewForm.Dispose()
 
             Try
                 If m_frmSyori Is Nothing = False Then

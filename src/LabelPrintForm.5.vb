@@ -104,10 +104,10 @@ Partial Public Class LabelPrintForm
             ' Only the 現品票 option picks the full tag; any other state takes the code-only branch
             ' below.
             If radGennPinn.Checked = True Then
-                ' The JAN barcode is used only when the raw value is non-blank and exactly 13
-                ' characters long. The length is taken before trimming, but the trimmed value is
-                ' what gets encoded. Anything else falls back to a QR code of the product code.
-                If Not CStr(drDisp(intMeisaiCnt)("JAN_CD")).Trim = "" And CStr(drDisp(intMeisaiCnt)("JAN_CD")).Length = CINT_DATA_COL Then
+                ' The JAN barcode is used only when the trimmed value is non-blank and exactly 13
+                ' characters long; that trimmed value is what gets encoded. Anything else falls
+                ' back to a QR code of the product code.
+                If Not CStr(drDisp(intMeisaiCnt)("JAN_CD")).Trim = "" And CStr(drDisp(intMeisaiCnt)("JAN_CD")).Trim.Length = CINT_DATA_COL Then
                     'JANコードのデータが示すバーコード（13）
                     barCode.Type = AdvanceSoftware.VBReport8.BarCode.BarCodeType.JAN13
                     barCode.Value = CStr(drDisp(intMeisaiCnt)("JAN_CD")).Trim()
@@ -377,9 +377,9 @@ Partial Public Class LabelPrintForm
 
 
             Else
-                ' The same JAN rule as the full tag: non-blank and exactly 13 characters before
+                ' The same JAN rule as the full tag: non-blank and exactly 13 characters after
                 ' trimming.
-                If Not CStr(drDisp(intMeisaiCnt)("JAN_CD")).Trim = "" And CStr(drDisp(intMeisaiCnt)("JAN_CD")).Length = CINT_DATA_COL Then
+                If Not CStr(drDisp(intMeisaiCnt)("JAN_CD")).Trim = "" And CStr(drDisp(intMeisaiCnt)("JAN_CD")).Trim.Length = CINT_DATA_COL Then
                     barCode.Type = AdvanceSoftware.VBReport8.BarCode.BarCodeType.JAN13
                     barCode.Value = CStr(drDisp(intMeisaiCnt)("JAN_CD")).Trim()
                     barCode.QRModel = AdvanceSoftware.VBReport8.BarCode.QRModel.Model2
@@ -413,9 +413,8 @@ Partial Public Class LabelPrintForm
                     barCode.DpiX = 900
                     barCode.DpiY = 900
                     barCode.Element = 30
-                    ' This QR value is the untrimmed product code, while the code printed below is
-                    ' trimmed.
-                    barCode.Value = CStr(drDisp(intMeisaiCnt)("HIN_CD"))
+                    ' As on the full tag, the QR code encodes the trimmed code printed below.
+                    barCode.Value = CStr(drDisp(intMeisaiCnt)("HIN_CD")).Trim
 
                     Dim hei3 As Double = barCode.GetScaleSize(AdvanceSoftware.VBReport8.BarCode.Unit.Mm).Height 'ﾊﾞｰｺｰﾄﾞ高さItem単位セット
                     Dim wid3 As Double = barCode.GetScaleSize(AdvanceSoftware.VBReport8.BarCode.Unit.Mm).Width  'ﾊﾞｰｺｰﾄﾞ幅Item単位セット
@@ -499,11 +498,10 @@ Partial Public Class LabelPrintForm
             CR = Nothing
 
         Catch ex As Exception
-            ' The exception is swallowed here and the warning box shows strErrMsg as initialised.
-            ' The caller gets no signal of the failure.
+            ' Passed on to PrintData, whose Catch stops the print and reports ex.Message.
             Dim st As New StackTrace()
             Dim sf As StackFrame = st.GetFrame(1)
-            MessageBox.Show(strErrMsg, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Throw
         End Try
 
     End Sub
@@ -549,8 +547,8 @@ Partial Public Class LabelPrintForm
             intOutCnt = 0
 
         Catch ex As Exception
-            ' As in SetRepMeisaiRow, the error is shown and swallowed, so a failed page change
-            ' leaves the counters as they were.
+            ' The error is shown and swallowed, so a failed page change leaves the counters as
+            ' they were.
             Dim st As New StackTrace()
             Dim sf As StackFrame = st.GetFrame(1)
             MessageBox.Show(strErrMsg, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' One test for each job, through FK01_Initialize and a real LabelPrintForm.
 ''' </summary>
 Public Class JobTests
@@ -95,10 +95,18 @@ Public Class JobTests
             Assert.False(frm.chkPreview.Checked)
             Assert.Equal(ReioutSyurui.YomitoriCd, m_Joken.Reiout)
             Assert.Equal(Kei_Senn.Nasi, m_Joken.Keisenn)
+            ' With no printer entry chosen, the rest is still saved and the last printer kept.
+            frm.radKeisenn_Ari.Checked = True
+            Search(frm)
+            frm.cboPrinter.SelectedIndex = -1
             frm.Close()
         End Using
+        IniGet(gstrMyPgIniFullPath, "LabelPrintForm", "radKeisenn_Ari_1", v)
+        Assert.Equal("1", v)
+        IniGet(gstrMyPgIniFullPath, "LabelPrintForm", "ZenkaiPrinterName", v)
+        Assert.Equal("PDF", v)
         Dim log As String() = File.ReadAllLines(Path.Combine(gstrLogDirNm, "ML71.log"))
-        Assert.Equal({"検索", "終了", "終了"}, log.Select(Function(l) l.Split(ControlChars.Tab)(2)).ToArray())
+        Assert.Equal({"検索", "終了", "検索", "終了"}, log.Select(Function(l) l.Split(ControlChars.Tab)(2)).ToArray())
     End Sub
 
     <Fact>

@@ -77,6 +77,26 @@ Public Class PrintTests
     End Sub
 
     <Fact>
+    Public Sub Print_CodeOnlyQrHoldsTheTrimmedCode_AndAFailedLabelStopsThePrintWithItsError()
+        FK01_Finalize()
+        TestEnv.Start(Rows & "UPDATE M52_HIN SET HIN_CD = 'P002  ' WHERE HIN_CD = 'P002';
+ALTER TABLE M52_HIN MODIFY HIN_NM VARCHAR(100) NULL; UPDATE M52_HIN SET HIN_NM = NULL WHERE HIN_CD = 'P003';")
+        Using frm As LabelPrintForm = OpenForm()
+            frm.radYomitori.Checked = True
+            Dim doc As XLWorkbook = Print(frm, 2)
+            Dim reader As New ZXing.BarcodeReader()
+            reader.Options.PossibleFormats = {ZXing.BarcodeFormat.QR_CODE}
+            Dim codes = doc.Worksheet("1").Pictures.Select(Function(p) reader.Decode(New Bitmap(p.ImageStream))).Where(Function(r) r IsNot Nothing)
+            Assert.Equal({"P002"}, codes.Select(Function(r) r.Text).ToArray())
+
+            frm.btnAllCancel.PerformClick()
+            frm.spdBody_Sheet1.AddSelection(2, 0, 1, 5)
+            Dim msgs = CloseDialogs(Sub() frm.btnF10.PerformClick())
+            Assert.EndsWith("PrintData", Assert.Single(msgs))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintWithoutPreview_LandsAsPdf()
         Dim pdfDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim started As Date = Date.UtcNow.AddSeconds(-1)
