@@ -1,4 +1,4 @@
-﻿''' <summary>
+''' <summary>
 ''' One test for each job, through FK01_Initialize and a real LabelPrintForm.
 ''' </summary>
 Public Class JobTests
