@@ -43,7 +43,6 @@ Partial Public Class LabelPrintForm
     ''' </summary>
     Private Sub SetRepMeisaiRow(ByVal drDisp() As DataRow, ByVal intMeisaiCnt As Integer, ByVal intXlsCol As Integer, ByVal intDenCnt As Integer, ByVal ii As Integer)
 
-        Dim strErrMsg As String = ""
         Dim CR As AdvanceSoftware.VBReport8.CellReport
         Dim shxlsRow As Integer
         Dim shxlsCol As Integer
