@@ -4,11 +4,6 @@ Imports System.Data.SqlClient
 Imports System.Text
 Imports System.Data.OleDb
 Imports GrapeCity.Win.Editors
-Imports VBReport8.Document
-Imports VBReport8.Shared
-Imports VBReport8.Viewer
-Imports VBReport8.CellReport
-Imports VBReport8.BarCode
 
 Module LabelPrintEnums
 

@@ -1,4 +1,3 @@
-Imports VBReport8.Viewer
 Imports FarPoint.Win.Spread
 
 Partial Public Class LabelPrintForm
