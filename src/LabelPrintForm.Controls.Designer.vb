@@ -35,26 +35,26 @@ Partial Class LabelPrintForm
     Friend WithEvents Label25 As System.Windows.Forms.Label
     Friend WithEvents txtHinKbn1 As Ctl_GcColorText
     Friend WithEvents txtHinKbn2 As Ctl_GcColorText
-    Friend WithEvents FifthProductKindNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinKbnNm5 As System.Windows.Forms.Label
     Friend WithEvents txtHinKbn3 As Ctl_GcColorText
-    Friend WithEvents FourthProductKindNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinKbnNm4 As System.Windows.Forms.Label
     Friend WithEvents txtHinKbn4 As Ctl_GcColorText
-    Friend WithEvents ThirdProductKindNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinKbnNm3 As System.Windows.Forms.Label
     Friend WithEvents txtHinKbn5 As Ctl_GcColorText
-    Friend WithEvents SecondProductKindNameLabel As System.Windows.Forms.Label
-    Friend WithEvents FirstProductKindNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinKbnNm2 As System.Windows.Forms.Label
+    Friend WithEvents lblHinKbnNm1 As System.Windows.Forms.Label
     Friend WithEvents Label41 As System.Windows.Forms.Label
-    Friend WithEvents SixthBannerNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinBnrRm6 As System.Windows.Forms.Label
     Friend WithEvents txtHinBnrCd6 As Ctl_GcCdBox
-    Friend WithEvents FifthBannerNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinBnrRm5 As System.Windows.Forms.Label
     Friend WithEvents txtHinBnrCd5 As Ctl_GcCdBox
-    Friend WithEvents FourthBannerNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinBnrRm4 As System.Windows.Forms.Label
     Friend WithEvents txtHinBnrCd4 As Ctl_GcCdBox
-    Friend WithEvents ThirdBannerNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinBnrRm3 As System.Windows.Forms.Label
     Friend WithEvents txtHinBnrCd3 As Ctl_GcCdBox
-    Friend WithEvents SecondBannerNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinBnrRm2 As System.Windows.Forms.Label
     Friend WithEvents txtHinBnrCd2 As Ctl_GcCdBox
-    Friend WithEvents FirstBannerNameLabel As System.Windows.Forms.Label
+    Friend WithEvents lblHinBnrRm1 As System.Windows.Forms.Label
     Friend WithEvents txtHinBnrCd1 As Ctl_GcCdBox
     Friend WithEvents Label42 As System.Windows.Forms.Label
     Friend WithEvents lblTikuTitle As System.Windows.Forms.Label

@@ -45,26 +45,26 @@ Partial Class LabelPrintForm
         Me.Label25 = New System.Windows.Forms.Label()
         Me.txtHinKbn1 = New MiteRio.Ctl_GcColorText(Me.components)
         Me.txtHinKbn2 = New MiteRio.Ctl_GcColorText(Me.components)
-        Me.FifthProductKindNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinKbnNm5 = New System.Windows.Forms.Label()
         Me.txtHinKbn3 = New MiteRio.Ctl_GcColorText(Me.components)
-        Me.FourthProductKindNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinKbnNm4 = New System.Windows.Forms.Label()
         Me.txtHinKbn4 = New MiteRio.Ctl_GcColorText(Me.components)
-        Me.ThirdProductKindNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinKbnNm3 = New System.Windows.Forms.Label()
         Me.txtHinKbn5 = New MiteRio.Ctl_GcColorText(Me.components)
-        Me.SecondProductKindNameLabel = New System.Windows.Forms.Label()
-        Me.FirstProductKindNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinKbnNm2 = New System.Windows.Forms.Label()
+        Me.lblHinKbnNm1 = New System.Windows.Forms.Label()
         Me.Label41 = New System.Windows.Forms.Label()
-        Me.SixthBannerNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinBnrRm6 = New System.Windows.Forms.Label()
         Me.txtHinBnrCd6 = New MiteRio.Ctl_GcCdBox(Me.components)
-        Me.FifthBannerNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinBnrRm5 = New System.Windows.Forms.Label()
         Me.txtHinBnrCd5 = New MiteRio.Ctl_GcCdBox(Me.components)
-        Me.FourthBannerNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinBnrRm4 = New System.Windows.Forms.Label()
         Me.txtHinBnrCd4 = New MiteRio.Ctl_GcCdBox(Me.components)
-        Me.ThirdBannerNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinBnrRm3 = New System.Windows.Forms.Label()
         Me.txtHinBnrCd3 = New MiteRio.Ctl_GcCdBox(Me.components)
-        Me.SecondBannerNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinBnrRm2 = New System.Windows.Forms.Label()
         Me.txtHinBnrCd2 = New MiteRio.Ctl_GcCdBox(Me.components)
-        Me.FirstBannerNameLabel = New System.Windows.Forms.Label()
+        Me.lblHinBnrRm1 = New System.Windows.Forms.Label()
         Me.txtHinBnrCd1 = New MiteRio.Ctl_GcCdBox(Me.components)
         Me.Label42 = New System.Windows.Forms.Label()
         Me.lblTikuTitle = New System.Windows.Forms.Label()
@@ -192,26 +192,26 @@ Partial Class LabelPrintForm
         Me.Panel1.Controls.Add(Me.Label25)
         Me.Panel1.Controls.Add(Me.txtHinKbn1)
         Me.Panel1.Controls.Add(Me.txtHinKbn2)
-        Me.Panel1.Controls.Add(Me.FifthProductKindNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinKbnNm5)
         Me.Panel1.Controls.Add(Me.txtHinKbn3)
-        Me.Panel1.Controls.Add(Me.FourthProductKindNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinKbnNm4)
         Me.Panel1.Controls.Add(Me.txtHinKbn4)
-        Me.Panel1.Controls.Add(Me.ThirdProductKindNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinKbnNm3)
         Me.Panel1.Controls.Add(Me.txtHinKbn5)
-        Me.Panel1.Controls.Add(Me.SecondProductKindNameLabel)
-        Me.Panel1.Controls.Add(Me.FirstProductKindNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinKbnNm2)
+        Me.Panel1.Controls.Add(Me.lblHinKbnNm1)
         Me.Panel1.Controls.Add(Me.Label41)
-        Me.Panel1.Controls.Add(Me.SixthBannerNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinBnrRm6)
         Me.Panel1.Controls.Add(Me.txtHinBnrCd6)
-        Me.Panel1.Controls.Add(Me.FifthBannerNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinBnrRm5)
         Me.Panel1.Controls.Add(Me.txtHinBnrCd5)
-        Me.Panel1.Controls.Add(Me.FourthBannerNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinBnrRm4)
         Me.Panel1.Controls.Add(Me.txtHinBnrCd4)
-        Me.Panel1.Controls.Add(Me.ThirdBannerNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinBnrRm3)
         Me.Panel1.Controls.Add(Me.txtHinBnrCd3)
-        Me.Panel1.Controls.Add(Me.SecondBannerNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinBnrRm2)
         Me.Panel1.Controls.Add(Me.txtHinBnrCd2)
-        Me.Panel1.Controls.Add(Me.FirstBannerNameLabel)
+        Me.Panel1.Controls.Add(Me.lblHinBnrRm1)
         Me.Panel1.Controls.Add(Me.txtHinBnrCd1)
         Me.Panel1.Controls.Add(Me.Label42)
         Me.Panel1.Controls.Add(Me.lblTikuTitle)
@@ -598,14 +598,14 @@ Partial Class LabelPrintForm
         Me.txtHinKbn2.Size = New System.Drawing.Size(20, 19)
         Me.txtHinKbn2.TabIndex = 19
         '
-        'FifthProductKindNameLabel
+        'lblHinKbnNm5
         '
-        Me.FifthProductKindNameLabel.Location = New System.Drawing.Point(568, 89)
-        Me.FifthProductKindNameLabel.Name = "FifthProductKindNameLabel"
-        Me.FifthProductKindNameLabel.Size = New System.Drawing.Size(77, 13)
-        Me.FifthProductKindNameLabel.TabIndex = 27
-        Me.FifthProductKindNameLabel.Text = "ＫＫＫＫＱ"
-        Me.FifthProductKindNameLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.lblHinKbnNm5.Location = New System.Drawing.Point(568, 89)
+        Me.lblHinKbnNm5.Name = "lblHinKbnNm5"
+        Me.lblHinKbnNm5.Size = New System.Drawing.Size(77, 13)
+        Me.lblHinKbnNm5.TabIndex = 27
+        Me.lblHinKbnNm5.Text = "ＫＫＫＫＱ"
+        Me.lblHinKbnNm5.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'txtHinKbn3
         '
@@ -624,14 +624,14 @@ Partial Class LabelPrintForm
         Me.txtHinKbn3.Size = New System.Drawing.Size(20, 19)
         Me.txtHinKbn3.TabIndex = 20
         '
-        'FourthProductKindNameLabel
+        'lblHinKbnNm4
         '
-        Me.FourthProductKindNameLabel.Location = New System.Drawing.Point(446, 89)
-        Me.FourthProductKindNameLabel.Name = "FourthProductKindNameLabel"
-        Me.FourthProductKindNameLabel.Size = New System.Drawing.Size(77, 13)
-        Me.FourthProductKindNameLabel.TabIndex = 26
-        Me.FourthProductKindNameLabel.Text = "ＫＫＫＫＱ"
-        Me.FourthProductKindNameLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.lblHinKbnNm4.Location = New System.Drawing.Point(446, 89)
+        Me.lblHinKbnNm4.Name = "lblHinKbnNm4"
+        Me.lblHinKbnNm4.Size = New System.Drawing.Size(77, 13)
+        Me.lblHinKbnNm4.TabIndex = 26
+        Me.lblHinKbnNm4.Text = "ＫＫＫＫＱ"
+        Me.lblHinKbnNm4.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'txtHinKbn4
         '
@@ -650,14 +650,14 @@ Partial Class LabelPrintForm
         Me.txtHinKbn4.Size = New System.Drawing.Size(20, 19)
         Me.txtHinKbn4.TabIndex = 21
         '
-        'ThirdProductKindNameLabel
+        'lblHinKbnNm3
         '
-        Me.ThirdProductKindNameLabel.Location = New System.Drawing.Point(331, 89)
-        Me.ThirdProductKindNameLabel.Name = "ThirdProductKindNameLabel"
-        Me.ThirdProductKindNameLabel.Size = New System.Drawing.Size(77, 13)
-        Me.ThirdProductKindNameLabel.TabIndex = 25
-        Me.ThirdProductKindNameLabel.Text = "ＫＫＫＫＱ"
-        Me.ThirdProductKindNameLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.lblHinKbnNm3.Location = New System.Drawing.Point(331, 89)
+        Me.lblHinKbnNm3.Name = "lblHinKbnNm3"
+        Me.lblHinKbnNm3.Size = New System.Drawing.Size(77, 13)
+        Me.lblHinKbnNm3.TabIndex = 25
+        Me.lblHinKbnNm3.Text = "ＫＫＫＫＱ"
+        Me.lblHinKbnNm3.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'txtHinKbn5
         '
@@ -676,24 +676,24 @@ Partial Class LabelPrintForm
         Me.txtHinKbn5.Size = New System.Drawing.Size(20, 19)
         Me.txtHinKbn5.TabIndex = 22
         '
-        'SecondProductKindNameLabel
+        'lblHinKbnNm2
         '
-        Me.SecondProductKindNameLabel.Location = New System.Drawing.Point(216, 89)
-        Me.SecondProductKindNameLabel.Name = "SecondProductKindNameLabel"
-        Me.SecondProductKindNameLabel.Size = New System.Drawing.Size(77, 13)
-        Me.SecondProductKindNameLabel.TabIndex = 24
-        Me.SecondProductKindNameLabel.Text = "ＫＫＫＫＱ"
-        Me.SecondProductKindNameLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.lblHinKbnNm2.Location = New System.Drawing.Point(216, 89)
+        Me.lblHinKbnNm2.Name = "lblHinKbnNm2"
+        Me.lblHinKbnNm2.Size = New System.Drawing.Size(77, 13)
+        Me.lblHinKbnNm2.TabIndex = 24
+        Me.lblHinKbnNm2.Text = "ＫＫＫＫＱ"
+        Me.lblHinKbnNm2.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
-        'FirstProductKindNameLabel
+        'lblHinKbnNm1
         '
-        Me.FirstProductKindNameLabel.Location = New System.Drawing.Point(108, 89)
-        Me.FirstProductKindNameLabel.Name = "FirstProductKindNameLabel"
-        Me.FirstProductKindNameLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.FirstProductKindNameLabel.Size = New System.Drawing.Size(77, 13)
-        Me.FirstProductKindNameLabel.TabIndex = 23
-        Me.FirstProductKindNameLabel.Text = "ＫＫＫＫＱ"
-        Me.FirstProductKindNameLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.lblHinKbnNm1.Location = New System.Drawing.Point(108, 89)
+        Me.lblHinKbnNm1.Name = "lblHinKbnNm1"
+        Me.lblHinKbnNm1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblHinKbnNm1.Size = New System.Drawing.Size(77, 13)
+        Me.lblHinKbnNm1.TabIndex = 23
+        Me.lblHinKbnNm1.Text = "ＫＫＫＫＱ"
+        Me.lblHinKbnNm1.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label41
         '
@@ -705,14 +705,14 @@ Partial Class LabelPrintForm
         Me.Label41.Text = "商品区分"
         Me.Label41.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'SixthBannerNameLabel
+        'lblHinBnrRm6
         '
-        Me.SixthBannerNameLabel.AutoSize = True
-        Me.SixthBannerNameLabel.Location = New System.Drawing.Point(568, 68)
-        Me.SixthBannerNameLabel.Name = "SixthBannerNameLabel"
-        Me.SixthBannerNameLabel.Size = New System.Drawing.Size(147, 13)
-        Me.SixthBannerNameLabel.TabIndex = 17
-        Me.SixthBannerNameLabel.Text = "商品分類名１２３４５"
+        Me.lblHinBnrRm6.AutoSize = True
+        Me.lblHinBnrRm6.Location = New System.Drawing.Point(568, 68)
+        Me.lblHinBnrRm6.Name = "lblHinBnrRm6"
+        Me.lblHinBnrRm6.Size = New System.Drawing.Size(147, 13)
+        Me.lblHinBnrRm6.TabIndex = 17
+        Me.lblHinBnrRm6.Text = "商品分類名１２３４５"
         '
         'txtHinBnrCd6
         '
@@ -731,7 +731,7 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd6.orgInvalidCdClear = True
         Me.txtHinBnrCd6.orgLabelNm1 = Nothing
         Me.txtHinBnrCd6.orgLabelNm2 = Nothing
-        Me.txtHinBnrCd6.orgLabelRm = Me.SixthBannerNameLabel
+        Me.txtHinBnrCd6.orgLabelRm = Me.lblHinBnrRm6
         Me.txtHinBnrCd6.orgNeedKeyDownSansyo = True
         Me.txtHinBnrCd6.orgNeedValidCheck = True
         Me.txtHinBnrCd6.orgNeedZaikoYou = False
@@ -741,14 +741,14 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd6.TabIndex = 11
         Me.txtHinBnrCd6.Text = "1234"
         '
-        'FifthBannerNameLabel
+        'lblHinBnrRm5
         '
-        Me.FifthBannerNameLabel.AutoSize = True
-        Me.FifthBannerNameLabel.Location = New System.Drawing.Point(360, 68)
-        Me.FifthBannerNameLabel.Name = "FifthBannerNameLabel"
-        Me.FifthBannerNameLabel.Size = New System.Drawing.Size(147, 13)
-        Me.FifthBannerNameLabel.TabIndex = 16
-        Me.FifthBannerNameLabel.Text = "商品分類名１２３４５"
+        Me.lblHinBnrRm5.AutoSize = True
+        Me.lblHinBnrRm5.Location = New System.Drawing.Point(360, 68)
+        Me.lblHinBnrRm5.Name = "lblHinBnrRm5"
+        Me.lblHinBnrRm5.Size = New System.Drawing.Size(147, 13)
+        Me.lblHinBnrRm5.TabIndex = 16
+        Me.lblHinBnrRm5.Text = "商品分類名１２３４５"
         '
         'txtHinBnrCd5
         '
@@ -767,7 +767,7 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd5.orgInvalidCdClear = True
         Me.txtHinBnrCd5.orgLabelNm1 = Nothing
         Me.txtHinBnrCd5.orgLabelNm2 = Nothing
-        Me.txtHinBnrCd5.orgLabelRm = Me.FifthBannerNameLabel
+        Me.txtHinBnrCd5.orgLabelRm = Me.lblHinBnrRm5
         Me.txtHinBnrCd5.orgNeedKeyDownSansyo = True
         Me.txtHinBnrCd5.orgNeedValidCheck = True
         Me.txtHinBnrCd5.orgNeedZaikoYou = False
@@ -777,14 +777,14 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd5.TabIndex = 10
         Me.txtHinBnrCd5.Text = "1234"
         '
-        'FourthBannerNameLabel
+        'lblHinBnrRm4
         '
-        Me.FourthBannerNameLabel.AutoSize = True
-        Me.FourthBannerNameLabel.Location = New System.Drawing.Point(156, 68)
-        Me.FourthBannerNameLabel.Name = "FourthBannerNameLabel"
-        Me.FourthBannerNameLabel.Size = New System.Drawing.Size(147, 13)
-        Me.FourthBannerNameLabel.TabIndex = 15
-        Me.FourthBannerNameLabel.Text = "商品分類名１２３４５"
+        Me.lblHinBnrRm4.AutoSize = True
+        Me.lblHinBnrRm4.Location = New System.Drawing.Point(156, 68)
+        Me.lblHinBnrRm4.Name = "lblHinBnrRm4"
+        Me.lblHinBnrRm4.Size = New System.Drawing.Size(147, 13)
+        Me.lblHinBnrRm4.TabIndex = 15
+        Me.lblHinBnrRm4.Text = "商品分類名１２３４５"
         '
         'txtHinBnrCd4
         '
@@ -803,7 +803,7 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd4.orgInvalidCdClear = True
         Me.txtHinBnrCd4.orgLabelNm1 = Nothing
         Me.txtHinBnrCd4.orgLabelNm2 = Nothing
-        Me.txtHinBnrCd4.orgLabelRm = Me.FourthBannerNameLabel
+        Me.txtHinBnrCd4.orgLabelRm = Me.lblHinBnrRm4
         Me.txtHinBnrCd4.orgNeedKeyDownSansyo = True
         Me.txtHinBnrCd4.orgNeedValidCheck = True
         Me.txtHinBnrCd4.orgNeedZaikoYou = False
@@ -813,14 +813,14 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd4.TabIndex = 9
         Me.txtHinBnrCd4.Text = "1234"
         '
-        'ThirdBannerNameLabel
+        'lblHinBnrRm3
         '
-        Me.ThirdBannerNameLabel.AutoSize = True
-        Me.ThirdBannerNameLabel.Location = New System.Drawing.Point(568, 49)
-        Me.ThirdBannerNameLabel.Name = "ThirdBannerNameLabel"
-        Me.ThirdBannerNameLabel.Size = New System.Drawing.Size(147, 13)
-        Me.ThirdBannerNameLabel.TabIndex = 14
-        Me.ThirdBannerNameLabel.Text = "商品分類名１２３４５"
+        Me.lblHinBnrRm3.AutoSize = True
+        Me.lblHinBnrRm3.Location = New System.Drawing.Point(568, 49)
+        Me.lblHinBnrRm3.Name = "lblHinBnrRm3"
+        Me.lblHinBnrRm3.Size = New System.Drawing.Size(147, 13)
+        Me.lblHinBnrRm3.TabIndex = 14
+        Me.lblHinBnrRm3.Text = "商品分類名１２３４５"
         '
         'txtHinBnrCd3
         '
@@ -839,7 +839,7 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd3.orgInvalidCdClear = True
         Me.txtHinBnrCd3.orgLabelNm1 = Nothing
         Me.txtHinBnrCd3.orgLabelNm2 = Nothing
-        Me.txtHinBnrCd3.orgLabelRm = Me.ThirdBannerNameLabel
+        Me.txtHinBnrCd3.orgLabelRm = Me.lblHinBnrRm3
         Me.txtHinBnrCd3.orgNeedKeyDownSansyo = True
         Me.txtHinBnrCd3.orgNeedValidCheck = True
         Me.txtHinBnrCd3.orgNeedZaikoYou = False
@@ -849,14 +849,14 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd3.TabIndex = 8
         Me.txtHinBnrCd3.Text = "1234"
         '
-        'SecondBannerNameLabel
+        'lblHinBnrRm2
         '
-        Me.SecondBannerNameLabel.AutoSize = True
-        Me.SecondBannerNameLabel.Location = New System.Drawing.Point(360, 49)
-        Me.SecondBannerNameLabel.Name = "SecondBannerNameLabel"
-        Me.SecondBannerNameLabel.Size = New System.Drawing.Size(147, 13)
-        Me.SecondBannerNameLabel.TabIndex = 13
-        Me.SecondBannerNameLabel.Text = "商品分類名１２３４５"
+        Me.lblHinBnrRm2.AutoSize = True
+        Me.lblHinBnrRm2.Location = New System.Drawing.Point(360, 49)
+        Me.lblHinBnrRm2.Name = "lblHinBnrRm2"
+        Me.lblHinBnrRm2.Size = New System.Drawing.Size(147, 13)
+        Me.lblHinBnrRm2.TabIndex = 13
+        Me.lblHinBnrRm2.Text = "商品分類名１２３４５"
         '
         'txtHinBnrCd2
         '
@@ -875,7 +875,7 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd2.orgInvalidCdClear = True
         Me.txtHinBnrCd2.orgLabelNm1 = Nothing
         Me.txtHinBnrCd2.orgLabelNm2 = Nothing
-        Me.txtHinBnrCd2.orgLabelRm = Me.SecondBannerNameLabel
+        Me.txtHinBnrCd2.orgLabelRm = Me.lblHinBnrRm2
         Me.txtHinBnrCd2.orgNeedKeyDownSansyo = True
         Me.txtHinBnrCd2.orgNeedValidCheck = True
         Me.txtHinBnrCd2.orgNeedZaikoYou = False
@@ -885,14 +885,14 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd2.TabIndex = 7
         Me.txtHinBnrCd2.Text = "1234"
         '
-        'FirstBannerNameLabel
+        'lblHinBnrRm1
         '
-        Me.FirstBannerNameLabel.AutoSize = True
-        Me.FirstBannerNameLabel.Location = New System.Drawing.Point(156, 49)
-        Me.FirstBannerNameLabel.Name = "FirstBannerNameLabel"
-        Me.FirstBannerNameLabel.Size = New System.Drawing.Size(147, 13)
-        Me.FirstBannerNameLabel.TabIndex = 12
-        Me.FirstBannerNameLabel.Text = "商品分類名１２３４５"
+        Me.lblHinBnrRm1.AutoSize = True
+        Me.lblHinBnrRm1.Location = New System.Drawing.Point(156, 49)
+        Me.lblHinBnrRm1.Name = "lblHinBnrRm1"
+        Me.lblHinBnrRm1.Size = New System.Drawing.Size(147, 13)
+        Me.lblHinBnrRm1.TabIndex = 12
+        Me.lblHinBnrRm1.Text = "商品分類名１２３４５"
         '
         'txtHinBnrCd1
         '
@@ -911,7 +911,7 @@ Partial Class LabelPrintForm
         Me.txtHinBnrCd1.orgInvalidCdClear = True
         Me.txtHinBnrCd1.orgLabelNm1 = Nothing
         Me.txtHinBnrCd1.orgLabelNm2 = Nothing
-        Me.txtHinBnrCd1.orgLabelRm = Me.FirstBannerNameLabel
+        Me.txtHinBnrCd1.orgLabelRm = Me.lblHinBnrRm1
         Me.txtHinBnrCd1.orgNeedKeyDownSansyo = True
         Me.txtHinBnrCd1.orgNeedValidCheck = True
         Me.txtHinBnrCd1.orgNeedZaikoYou = False

@@ -95,12 +95,12 @@ Partial Public Class LabelPrintForm
             Me.txtHinCdTo.Text = ""
             Me.txtHinCdTo.CdCheck()
 
-            Me.FirstBannerNameLabel.Text = ""
-            Me.SecondBannerNameLabel.Text = ""
-            Me.ThirdBannerNameLabel.Text = ""
-            Me.FourthBannerNameLabel.Text = ""
-            Me.FifthBannerNameLabel.Text = ""
-            Me.SixthBannerNameLabel.Text = ""
+            Me.lblHinBnrRm1.Text = ""
+            Me.lblHinBnrRm2.Text = ""
+            Me.lblHinBnrRm3.Text = ""
+            Me.lblHinBnrRm4.Text = ""
+            Me.lblHinBnrRm5.Text = ""
+            Me.lblHinBnrRm6.Text = ""
             Me.txtHinBnrCd1.Text = ""
             Me.txtHinBnrCd2.Text = ""
             Me.txtHinBnrCd3.Text = ""
@@ -108,11 +108,11 @@ Partial Public Class LabelPrintForm
             Me.txtHinBnrCd5.Text = ""
             Me.txtHinBnrCd6.Text = ""
 
-            Me.FirstProductKindNameLabel.Text = gstrHIN_KBN1
-            Me.SecondProductKindNameLabel.Text = gstrHIN_KBN2
-            Me.ThirdProductKindNameLabel.Text = gstrHIN_KBN3
-            Me.FourthProductKindNameLabel.Text = gstrHIN_KBN4
-            Me.FifthProductKindNameLabel.Text = gstrHIN_KBN5
+            Me.lblHinKbnNm1.Text = gstrHIN_KBN1
+            Me.lblHinKbnNm2.Text = gstrHIN_KBN2
+            Me.lblHinKbnNm3.Text = gstrHIN_KBN3
+            Me.lblHinKbnNm4.Text = gstrHIN_KBN4
+            Me.lblHinKbnNm5.Text = gstrHIN_KBN5
             Me.txtHinKbn1.Text = ""
             Me.txtHinKbn2.Text = ""
             Me.txtHinKbn3.Text = ""

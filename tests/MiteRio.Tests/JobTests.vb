@@ -17,7 +17,7 @@ Public Class JobTests
             Assert.Equal("３列×９行（２７面）", frm.lblYoshi.Text)
             Assert.Equal(9, frm.cboCol.Items.Count)
             Assert.True(frm.radKeisenn_Nasi.Checked)
-            Assert.Equal("色", frm.FirstProductKindNameLabel.Text)
+            Assert.Equal("色", frm.lblHinKbnNm1.Text)
             Assert.Equal("PDF", frm.cboPrinter.SelectedItem.Text)
             Assert.False(frm.btnF10.Enabled)
         End Using
