@@ -96,7 +96,7 @@ Partial Public Class LabelPrintForm
     '    　：e     : EventArgs: イベント
     '　戻値：なし
     '------------------------------------------------------------------------------
-    Private Sub txtDenYmdFr_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtChgYmdFr.Validated
+    Private Sub txtChgYmdFr_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtChgYmdFr.Validated
 
         Dim txtYmdFr As Ctl_GcColorDate = txtChgYmdFr
         Dim txtYmdTo As Ctl_GcColorDate = txtChgYmdTo

@@ -421,11 +421,11 @@ Partial Public Class LabelPrintForm
     End Function
 
     '============================================================================================
-    '処  理  名: FRM_DL11_001_FormClosing  フォームのクローズイベント
-    '関  数  名：FRM_DL11_001_FormClosing
-    '機能概要  ：FRM_DL11_001_FormClosing
+    '処  理  名: FRM_ML71_001_FormClosing  フォームのクローズイベント
+    '関  数  名：FRM_ML71_001_FormClosing
+    '機能概要  ：FRM_ML71_001_FormClosing
     '============================================================================================
-    Private Sub FRM_DL11_001_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FRM_ML71_001_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         'ビジネスロジック処理
         FK01_WriteOpeLog("終了", "")
@@ -496,11 +496,11 @@ Partial Public Class LabelPrintForm
     End Sub
 
     '============================================================================================
-    '処  理  名: FRM_DL11_001_KeyDown  ファンクションキー押下処理
-    '関  数  名：FRM_DL11_001_KeyDown
-    '機能概要  ：FRM_DL11_001_KeyDown
+    '処  理  名: FRM_ML71_001_KeyDown  ファンクションキー押下処理
+    '関  数  名：FRM_ML71_001_KeyDown
+    '機能概要  ：FRM_ML71_001_KeyDown
     '============================================================================================
-    Private Sub FRM_DL11_001_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub FRM_ML71_001_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         ' F-keys are ignored while a drop-down list is open, so that F1 does not search
         ' mid-selection.
