@@ -70,7 +70,7 @@ Partial Public Class LabelPrintForm
             ' The message is set only by the Catch block, so it is shown only when an error
             ' occurred.
             If strErrMsg <> "" Then
-                MessageBox.Show(strErrMsg, C_XLS_SHEET_NM_KENPIN, _
+                MessageBox.Show(strErrMsg, C_MSGBOX_TITLE, _
                         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Try
@@ -243,7 +243,7 @@ Partial Public Class LabelPrintForm
         Catch ex As Exception
             Dim Frame As System.Diagnostics.StackFrame = New System.Diagnostics.StackTrace().GetFrame(1)
             strErrMsg = ex.Message
-            MessageBox.Show(strErrMsg, C_XLS_SHEET_NM_KENPIN, _
+            MessageBox.Show(strErrMsg, C_MSGBOX_TITLE, _
                         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 

@@ -239,9 +239,7 @@ Partial Public Class LabelPrintForm
                 & thismethod.Name
         Finally
             If ErrMsg <> "" Then
-                ' C_XLS_SHEET_NM_KENPIN is used as the caption of every message box on this
-                ' screen.
-                MessageBox.Show(ErrMsg, C_XLS_SHEET_NM_KENPIN, _
+                MessageBox.Show(ErrMsg, C_MSGBOX_TITLE, _
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ' Abort marks a failed construction for the code that opens this form.
                 Me.DialogResult = Windows.Forms.DialogResult.Abort
@@ -348,7 +346,7 @@ Partial Public Class LabelPrintForm
                 & thismethod.Name
         Finally
             If ErrMsg <> "" Then
-                MessageBox.Show(ErrMsg, C_XLS_SHEET_NM_KENPIN, _
+                MessageBox.Show(ErrMsg, C_MSGBOX_TITLE, _
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 SubChangeMode(MyMode.InitErr)
             End If
@@ -594,7 +592,7 @@ Partial Public Class LabelPrintForm
                         & thismethod.Name
         Finally
             If strErrMsg <> "" Then
-                MessageBox.Show(strErrMsg, C_XLS_SHEET_NM_KENPIN, _
+                MessageBox.Show(strErrMsg, C_MSGBOX_TITLE, _
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Try
@@ -720,7 +718,7 @@ Partial Public Class LabelPrintForm
             Me.Cursor = Cursors.Default
 
             If ErrMsg <> "" Then
-                MessageBox.Show(ErrMsg, C_XLS_SHEET_NM_KENPIN, _
+                MessageBox.Show(ErrMsg, C_MSGBOX_TITLE, _
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Try

@@ -550,7 +550,7 @@ Partial Public Class LabelPrintForm
             ' they were.
             Dim st As New StackTrace()
             Dim sf As StackFrame = st.GetFrame(1)
-            MessageBox.Show(strErrMsg, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(strErrMsg, C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub

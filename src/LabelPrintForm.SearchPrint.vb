@@ -14,7 +14,7 @@ Partial Public Class LabelPrintForm
             ' Only the start date is required; an empty end date leaves the range open.
             If Trim(txtChgYmdFr.Text) = "" Then
                 ActiveControl = txtChgYmdFr
-                MessageBox.Show("登録日の開始範囲を入力してください。", C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("登録日の開始範囲を入力してください。", C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ' Exit Try skips FncExit, so the message is shown here and the Finally block has
                 ' nothing left to show.
                 Exit Try
@@ -25,7 +25,7 @@ Partial Public Class LabelPrintForm
                 ' fixed-width format.
                 If txtChgYmdFr.Text > txtChgYmdTo.Text Then
                     ActiveControl = txtChgYmdTo
-                    MessageBox.Show("登録日の範囲指定が不正です", C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show("登録日の範囲指定が不正です", C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Try
                 End If
             End If
@@ -81,7 +81,7 @@ FncExit:
             Cursor = Cursors.Default
 
             If wstrErrMsg <> "" Then
-                MessageBox.Show(wstrErrMsg, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(wstrErrMsg, C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ' Cleared so the Finally block does not show the same message a second time.
                 wstrErrMsg = ""
             End If
@@ -94,7 +94,7 @@ FncExit:
             wstrErrMsg = ex.Message & vbCrLf & vbCrLf & sf.GetMethod().ReflectedType.ToString & vbCrLf & sf.GetMethod().Name
         Finally
             If wstrErrMsg <> "" Then
-                MessageBox.Show(wstrErrMsg, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(wstrErrMsg, C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Try
         Return ret
@@ -183,7 +183,7 @@ FncExit:
             wstrErrMsg = ex.Message & vbCrLf & vbCrLf & sf.GetMethod().ReflectedType.ToString & vbCrLf & sf.GetMethod().Name
         Finally
             If wstrErrMsg <> "" Then
-                MessageBox.Show(wstrErrMsg, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(wstrErrMsg, C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Try
         Return ret
@@ -248,7 +248,7 @@ FncExit:
             wstr = ex.Message & vbCrLf & vbCrLf & sf.GetMethod().ReflectedType.ToString & vbCrLf & sf.GetMethod().Name
         Finally
             If wstr <> "" Then
-                MessageBox.Show(wstr, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(wstr, C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Try
         Return ret
@@ -310,7 +310,7 @@ FncExit:
 
         Finally
             If strMsg <> "" Then
-                MessageBox.Show(strMsg, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(strMsg, C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Try
     End Sub
@@ -428,7 +428,7 @@ FncExit:
             Me.Enabled = True
             Me.Cursor = Cursors.Default
             If wstrErrMsg <> "" Then
-                MessageBox.Show(wstrErrMsg, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(wstrErrMsg, C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Try
     End Sub
@@ -465,7 +465,7 @@ FncExit:
                     ' The message is shown here, not through PO_ErrMsg, so ret stays -255 and the
                     ' caller shows nothing more.
                     MessageBox.Show("使えるプリンタがありませんでした。印刷を中止します" & vbCrLf & _
-                                    "プリンタを設定してください", C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK)
+                                    "プリンタを設定してください", C_MSGBOX_TITLE, MessageBoxButtons.OK)
                     Exit Try
                 End If
             End If
@@ -677,7 +677,7 @@ FncExit:
             wstrErrMsg = ex.Message & vbCrLf & vbCrLf & sf.GetMethod().ReflectedType.ToString & vbCrLf & sf.GetMethod().Name
         Finally
             If wstrErrMsg <> "" Then
-                MessageBox.Show(wstrErrMsg, C_XLS_SHEET_NM_KENPIN, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(wstrErrMsg, C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Try
         Return ret
