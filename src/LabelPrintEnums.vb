@@ -96,9 +96,7 @@ Module LabelPrintEnums
 
             Me.Maisuu = 1
 
-            ' Same text as G_GENPINN, so the default layout matches the Gennpinn label type set
-            ' above.
-            Me.ReioutKikaku = "２列×５行（１０面）"
+            Me.ReioutKikaku = G_GENPINN
 
             Me.Retume = 1
 

@@ -191,7 +191,7 @@ Partial Public Class LabelPrintForm
     Private Sub radGennPinn_CheckedChanged(sender As Object, e As EventArgs) Handles radGennPinn.CheckedChanged
 
         If Me.radGennPinn.Checked Then
-            lblYoshi.Text = "２列×５行（１０面）"
+            lblYoshi.Text = G_GENPINN
             cboCol.Items.Clear()
             For i As Integer = 1 To 5
                 cboCol.AddList(i.ToString, i)
@@ -202,7 +202,7 @@ Partial Public Class LabelPrintForm
                 cboRow.AddList(i.ToString, i)
             Next
         ElseIf Me.radYomitori.Checked Then
-            lblYoshi.Text = "３列×９行（２７面）"
+            lblYoshi.Text = G_YOMITORI
             cboCol.Items.Clear()
             For i As Integer = 1 To 9
                 cboCol.AddList(i.ToString, i)

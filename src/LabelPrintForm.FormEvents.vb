@@ -128,7 +128,7 @@ Partial Public Class LabelPrintForm
             Me.lblSoukoNm.Text = "" '2011/03/09 追加
 
             Me.radGennPinn.Checked = True
-            Me.lblYoshi.Text = "２列×５行（１０面）" '2014.05.20
+            Me.lblYoshi.Text = G_GENPINN '2014.05.20
             Me.txtMaisuu.Text = "1"
 
             ' cboCol 1–5 and cboRow 1–2 give the 10 start positions of the tag sheet (5 × 2 = 10).
@@ -166,16 +166,16 @@ Partial Public Class LabelPrintForm
                               "PrintOut1", wkIniVal)
             If wkIniVal = "1" Then
                 Me.radGennPinn.Checked = True
-                Me.lblYoshi.Text = "２列×５行（１０面）" '2014.05.20
+                Me.lblYoshi.Text = G_GENPINN '2014.05.20
             ElseIf wkIniVal = "0" Then
                 Me.radGennPinn.Checked = False
-                Me.lblYoshi.Text = "３列×９行（２７面）" '2014.05.20
+                Me.lblYoshi.Text = G_YOMITORI '2014.05.20
             End If
             Call IniGet(gstrMyPgIniFullPath, Me.Name, _
                                 "PrintOut2", wkIniVal)
             If wkIniVal = "1" Then
                 Me.radYomitori.Checked = True
-                Me.lblYoshi.Text = "３列×９行（２７面）" ' ２列×５行（１０面）を参照 2015.01.13
+                Me.lblYoshi.Text = G_YOMITORI ' ２列×５行（１０面）を参照 2015.01.13
 
                 Me.cboCol.Items.Clear()
                 For i As Integer = 1 To 9
@@ -194,7 +194,7 @@ Partial Public Class LabelPrintForm
             ElseIf wkIniVal = "0" Then
                 Me.radYomitori.Checked = False
 
-                Me.lblYoshi.Text = "２列×５行（１０面）"
+                Me.lblYoshi.Text = G_GENPINN
 
                 Me.cboCol.Items.Clear()
                 For i As Integer = 1 To 5

@@ -135,7 +135,7 @@ Partial Public Class LabelPrintForm
                     ' written at all. CInt throws if the column can't be converted, and that throw
                     ' lands in the Catch below.
                     If CInt(drDisp(intMeisaiCnt)("HIRI_SUR")) > 0 Then
-                        CR.Cell("**入数タイトル", shxlsRow, shxlsCol).Value = "入数"
+                        CR.Cell("**入数タイトル", shxlsRow, shxlsCol).Value = G_IRISUU
                         CR.Cell("**入数", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIRI_SUR"))
                     Else
                         CR.Cell("**入数タイトル", shxlsRow, shxlsCol).Value = ""
@@ -148,12 +148,11 @@ Partial Public Class LabelPrintForm
                     CR.Cell("**枚数", shxlsRow, shxlsCol).Value = ii + 1
                     CR.Cell("**会社名", shxlsRow, shxlsCol).Value = AppGlobals.gstrKaiMei
                     CR.Cell("**規格タイトル", shxlsRow, shxlsCol).Value = AppGlobals.gstrKIKAKU_TITLE
-                    ' The sheet name constant doubles as the printed title.
-                    CR.Cell("**現品票タイトル", shxlsRow, shxlsCol).Value = C_XLS_SHEET_NM_KENPIN
-                    CR.Cell("**商品コードタイトル", shxlsRow, shxlsCol).Value = "商品コード"
-                    CR.Cell("**品名タイトル", shxlsRow, shxlsCol).Value = "品名"
-                    CR.Cell("**検印タイトル1", shxlsRow, shxlsCol).Value = "検"
-                    CR.Cell("**検印タイトル2", shxlsRow, shxlsCol).Value = "品"
+                    CR.Cell("**現品票タイトル", shxlsRow, shxlsCol).Value = G_GENNPINN
+                    CR.Cell("**商品コードタイトル", shxlsRow, shxlsCol).Value = G_HINCD
+                    CR.Cell("**品名タイトル", shxlsRow, shxlsCol).Value = G_HINNM
+                    CR.Cell("**検印タイトル1", shxlsRow, shxlsCol).Value = G_KENNINN_1
+                    CR.Cell("**検印タイトル2", shxlsRow, shxlsCol).Value = G_KENNINN_2
 
                 Else
                     'QRコード(2)
@@ -178,7 +177,7 @@ Partial Public Class LabelPrintForm
                     CR.Cell("**QRコード", shxlsRow, shxlsCol).Drawing.AddImage(barCode.GetBarCodeImage(System.Drawing.Imaging.ImageFormat.Png), wid3, hei3)
                     CR.Cell("**商品コード", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIN_CD")).Trim
                     If CInt(drDisp(intMeisaiCnt)("HIRI_SUR")) > 0 Then
-                        CR.Cell("**入数タイトル", shxlsRow, shxlsCol).Value = "入数"
+                        CR.Cell("**入数タイトル", shxlsRow, shxlsCol).Value = G_IRISUU
                         CR.Cell("**入数", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIRI_SUR"))
                     Else
                         CR.Cell("**入数タイトル", shxlsRow, shxlsCol).Value = ""
@@ -191,11 +190,11 @@ Partial Public Class LabelPrintForm
 
                     CR.Cell("**会社名", shxlsRow, shxlsCol).Value = AppGlobals.gstrKaiMei
                     CR.Cell("**規格タイトル", shxlsRow, shxlsCol).Value = AppGlobals.gstrKIKAKU_TITLE
-                    CR.Cell("**現品票タイトル", shxlsRow, shxlsCol).Value = C_XLS_SHEET_NM_KENPIN
-                    CR.Cell("**商品コードタイトル", shxlsRow, shxlsCol).Value = "商品コード"
-                    CR.Cell("**品名タイトル", shxlsRow, shxlsCol).Value = "品名"
-                    CR.Cell("**検印タイトル1", shxlsRow, shxlsCol).Value = "検"
-                    CR.Cell("**検印タイトル2", shxlsRow, shxlsCol).Value = "品"
+                    CR.Cell("**現品票タイトル", shxlsRow, shxlsCol).Value = G_GENNPINN
+                    CR.Cell("**商品コードタイトル", shxlsRow, shxlsCol).Value = G_HINCD
+                    CR.Cell("**品名タイトル", shxlsRow, shxlsCol).Value = G_HINNM
+                    CR.Cell("**検印タイトル1", shxlsRow, shxlsCol).Value = G_KENNINN_1
+                    CR.Cell("**検印タイトル2", shxlsRow, shxlsCol).Value = G_KENNINN_2
 
                 End If
 
