@@ -84,17 +84,17 @@ Partial Public Class LabelPrintForm
                 ' Code-only layout: 16-row labels, three stacked per 48-row band, bands 9 columns
                 ' apart. CInt rounding makes the test true from 25, but Floor keeps the offset at
                 ' 0 below 48.
-                If CInt(intXlsCol / 16 / 3) >= 1 Then
-                    shxlsCol = (Math.Floor(intXlsCol / 16 / 3)) * 9
+                If CInt(intXlsCol / CINT_DATA_ROW_2 / 3) >= 1 Then
+                    shxlsCol = (Math.Floor(intXlsCol / CINT_DATA_ROW_2 / 3)) * CINT_DATA_COL_2
                 Else
                     shxlsCol = 0
                 End If
-                If intXlsCol / 16 >= 3 Then
+                If intXlsCol / CINT_DATA_ROW_2 >= 3 Then
                     ' The row is x mod 48. For example, 112 gives row 16 with column offset 18.
-                    shxlsRow = (intXlsCol) - CInt(Math.Floor(intXlsCol / 48) * 48)
+                    shxlsRow = (intXlsCol) - CInt(Math.Floor(intXlsCol / (CINT_DATA_ROW_2 * 3)) * (CINT_DATA_ROW_2 * 3))
                 Else
                     ' Below 48 this equals x. For example, 32 gives row 32 in the first band.
-                    shxlsRow = (((intXlsCol + 16) / 16) - 1) * 16
+                    shxlsRow = (((intXlsCol + CINT_DATA_ROW_2) / CINT_DATA_ROW_2) - 1) * CINT_DATA_ROW_2
                 End If
             End If
 
@@ -533,10 +533,10 @@ Partial Public Class LabelPrintForm
 
             If Me.radGennPinn.Checked = True Then
                 ' Repeats the 65-row page layout of the 現品票 sheet onto the new page.
-                XlsxReport1.Page.Repeat(1, C_DSN_PAGEROW_1)
+                XlsxReport1.Page.Repeat(C_DSN_START_ROW_1, C_DSN_PAGEROW_1)
             ElseIf radYomitori.Checked = True Then
                 ' Repeats the 81-row page layout of the 読取コードのみ sheet onto the new page.
-                XlsxReport1.Page.Repeat(1, C_DSN_PAGEROW_2)
+                XlsxReport1.Page.Repeat(C_DSN_START_ROW_2, C_DSN_PAGEROW_2)
             End If
 
             ' Resetting to 0 puts the next label in the top left slot, through the 0 case in

@@ -206,12 +206,12 @@ FncExit:
 
                 For i As Integer = 0 To m_dtHin.Rows.Count - 1
                     Dim dr As DataRow = m_dtHin.Rows(i)
-                    .Cells(i, 0).Text = dr.Item("HIN_CD").ToString()
-                    .Cells(i, 1).Text = dr.Item("HIN_NM").ToString()
-                    .Cells(i, 2).Text = dr.Item("HIN_NM2").ToString()
-                    .Cells(i, 3).Text = dr.Item("SOUKO_RM").ToString()
-                    .Cells(i, 4).Text = dr.Item("SIRSK_RM").ToString()
-                    .Cells(i, 5).Text = dr.Item("TRK_YMD").ToString()
+                    .Cells(i, enmCol.ProductCode).Text = dr.Item("HIN_CD").ToString()
+                    .Cells(i, enmCol.ProductName).Text = dr.Item("HIN_NM").ToString()
+                    .Cells(i, enmCol.Spec).Text = dr.Item("HIN_NM2").ToString()
+                    .Cells(i, enmCol.SoukoRm).Text = dr.Item("SOUKO_RM").ToString()
+                    .Cells(i, enmCol.SirskRm).Text = dr.Item("SIRSK_RM").ToString()
+                    .Cells(i, enmCol.NewYmd).Text = dr.Item("TRK_YMD").ToString()
 
                     If m_frmSyori Is Nothing = False Then
                         m_frmSyori.CountUp(1)
@@ -231,12 +231,12 @@ FncExit:
             ' Display mode is the only mode that enables F10 (printing).
             SubChangeMode(MyMode.Display)
 
-            spdBody.ActiveSheet.ColumnHeader.Cells(0, 0).Text = "商品コード"
-            spdBody.ActiveSheet.ColumnHeader.Cells(0, 1).Text = "商品名"
-            spdBody.ActiveSheet.ColumnHeader.Cells(0, 2).Text = CStr(gstrKIKAKU_TITLE)
-            spdBody.ActiveSheet.ColumnHeader.Cells(0, 3).Text = "主倉庫略名"
-            spdBody.ActiveSheet.ColumnHeader.Cells(0, 4).Text = "主仕入先略名"
-            spdBody.ActiveSheet.ColumnHeader.Cells(0, 5).Text = "新規登録日"
+            spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.ProductCode).Text = "商品コード"
+            spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.ProductName).Text = "商品名"
+            spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.Spec).Text = CStr(gstrKIKAKU_TITLE)
+            spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.SoukoRm).Text = "主倉庫略名"
+            spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.SirskRm).Text = "主仕入先略名"
+            spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.NewYmd).Text = "新規登録日"
 
             ret = 0
 
@@ -527,14 +527,14 @@ FncExit:
             Dim intRowIdx As Integer = 0
 
             If radGennPinn.Checked = True Then
-                XlsxReport1.Page.Repeat(1, C_DSN_PAGEROW_1)
+                XlsxReport1.Page.Repeat(C_DSN_START_ROW_1, C_DSN_PAGEROW_1)
                 intPrintRowCount = 2
                 intAddRow = CINT_DATA_ROW
-                PrintRowCount = 10
+                PrintRowCount = CINT_PAGE_MAX_ROW
             ElseIf radYomitori.Checked = True Then
-                XlsxReport1.Page.Repeat(1, C_DSN_PAGEROW_2)
+                XlsxReport1.Page.Repeat(C_DSN_START_ROW_2, C_DSN_PAGEROW_2)
                 intPrintRowCount = 3
-                intAddRow = 16
+                intAddRow = CINT_DATA_ROW_2
                 PrintRowCount = CINT_PAGE_MAX_ROW_2
             End If
 
