@@ -136,7 +136,6 @@ Module LabelPrintEnums
         m_JokenSql.Length = 0
 
         '値なしで初期化
-        Dim ds As New DataSet
         SubMakeJokenSql = -255
         ' Reads the module-level m_Joken, so the caller must fill it before this runs.
         With m_Joken

@@ -241,7 +241,6 @@ Partial Public Class LabelPrintForm
             End If
 
         Catch ex As Exception
-            Dim Frame As System.Diagnostics.StackFrame = New System.Diagnostics.StackTrace().GetFrame(1)
             strErrMsg = ex.Message
             MessageBox.Show(strErrMsg, C_MSGBOX_TITLE, _
                         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

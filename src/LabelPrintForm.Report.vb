@@ -144,7 +144,7 @@ Partial Public Class LabelPrintForm
                     CR.Cell("**品名２", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIN_NM2"))
                     CR.Cell("**商品名", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIN_NM"))
                     ' The total shown is the typed text, not a count derived from the rows.
-                    CR.Cell("**総枚数", shxlsRow, shxlsCol).Value = Me.txtMaisuu.Text.ToString
+                    CR.Cell("**総枚数", shxlsRow, shxlsCol).Value = Me.txtMaisuu.Text
                     CR.Cell("**枚数", shxlsRow, shxlsCol).Value = ii + 1
                     CR.Cell("**会社名", shxlsRow, shxlsCol).Value = AppGlobals.gstrKaiMei
                     CR.Cell("**規格タイトル", shxlsRow, shxlsCol).Value = AppGlobals.gstrKIKAKU_TITLE
@@ -185,7 +185,7 @@ Partial Public Class LabelPrintForm
 
                     CR.Cell("**品名２", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIN_NM2"))
                     CR.Cell("**商品名", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIN_NM"))
-                    CR.Cell("**総枚数", shxlsRow, shxlsCol).Value = Me.txtMaisuu.Text.ToString
+                    CR.Cell("**総枚数", shxlsRow, shxlsCol).Value = Me.txtMaisuu.Text
                     CR.Cell("**枚数", shxlsRow, shxlsCol).Value = ii + 1
 
                     CR.Cell("**会社名", shxlsRow, shxlsCol).Value = AppGlobals.gstrKaiMei
@@ -399,7 +399,7 @@ Partial Public Class LabelPrintForm
                     CR.Cell("**QRコード", shxlsRow, shxlsCol).Value = ""
                     CR.Cell("**商品コード", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIN_CD")).Trim
                     CR.Cell("**商品名", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIN_NM"))
-                    CR.Cell("**総枚数", shxlsRow, shxlsCol).Value = Me.txtMaisuu.Text.ToString
+                    CR.Cell("**総枚数", shxlsRow, shxlsCol).Value = Me.txtMaisuu.Text
                     CR.Cell("**枚数", shxlsRow, shxlsCol).Value = ii + 1
                 Else
                     'QRコード(2)
@@ -422,7 +422,7 @@ Partial Public Class LabelPrintForm
                     CR.Cell("**QRコード", shxlsRow, shxlsCol).Drawing.AddImage(barCode.GetBarCodeImage(System.Drawing.Imaging.ImageFormat.Png), wid3, hei3)
                     CR.Cell("**商品コード", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIN_CD")).Trim
                     CR.Cell("**商品名", shxlsRow, shxlsCol).Value = CStr(drDisp(intMeisaiCnt)("HIN_NM"))
-                    CR.Cell("**総枚数", shxlsRow, shxlsCol).Value = Me.txtMaisuu.Text.ToString
+                    CR.Cell("**総枚数", shxlsRow, shxlsCol).Value = Me.txtMaisuu.Text
                     CR.Cell("**枚数", shxlsRow, shxlsCol).Value = ii + 1
 
                 End If
@@ -497,8 +497,6 @@ Partial Public Class LabelPrintForm
 
         Catch ex As Exception
             ' Passed on to PrintData, whose Catch stops the print and reports ex.Message.
-            Dim st As New StackTrace()
-            Dim sf As StackFrame = st.GetFrame(1)
             Throw
         End Try
 
@@ -547,8 +545,6 @@ Partial Public Class LabelPrintForm
         Catch ex As Exception
             ' The error is shown and swallowed, so a failed page change leaves the counters as
             ' they were.
-            Dim st As New StackTrace()
-            Dim sf As StackFrame = st.GetFrame(1)
             MessageBox.Show(strErrMsg, C_MSGBOX_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 

@@ -233,7 +233,7 @@ FncExit:
 
             spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.ProductCode).Text = "商品コード"
             spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.ProductName).Text = "商品名"
-            spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.Spec).Text = CStr(gstrKIKAKU_TITLE)
+            spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.Spec).Text = gstrKIKAKU_TITLE
             spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.SoukoRm).Text = "主倉庫略名"
             spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.SirskRm).Text = "主仕入先略名"
             spdBody.ActiveSheet.ColumnHeader.Cells(0, enmCol.NewYmd).Text = "新規登録日"
