@@ -297,7 +297,7 @@ Partial Public Class LabelPrintForm
                 End If
                 Dim Printout1 As Boolean = Me.radGennPinn.Checked
                 Dim Printout2 As Boolean = Me.radYomitori.Checked
-                If m_Joken.Reiout = LabelPrintEnums.ReioutSyurui.GennPinn Then
+                If m_Joken.Reiout = LabelPrintEnums.ReioutSyurui.Gennpinn Then
                     Me.radGennPinn.Checked = True
                 Else
                     Me.radGennPinn.Checked = False
