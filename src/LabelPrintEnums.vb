@@ -135,7 +135,6 @@ Module LabelPrintEnums
         ' conditions from the previous run would pile up.
         m_JokenSql.Length = 0
 
-        '値なしで初期化
         SubMakeJokenSql = -255
         ' Reads the module-level m_Joken, so the caller must fill it before this runs.
         With m_Joken
